@@ -1,0 +1,6 @@
+''' <summary>
+''' Controls and layout are declared in the designer half of this partial class.
+''' </summary>
+Public Class Parameters
+
+End Class
