@@ -12,6 +12,14 @@ Public Class mainForm
     ''' </summary>
     Private ValveControlList As New List(Of IvalveControlForm)
 
+    ''' <summary>
+    ''' AutoSize shrinks the form to its contents. Mono's Windows Forms does not hold it at
+    ''' MinimumSize while doing so, as .NET does, so with no panel the window would collapse.
+    ''' </summary>
+    Protected Overrides Sub SetBoundsCore(x As Integer, y As Integer, width As Integer, height As Integer, specified As BoundsSpecified)
+        MyBase.SetBoundsCore(x, y, Math.Max(width, MinimumSize.Width), Math.Max(height, MinimumSize.Height), specified)
+    End Sub
+
     Private Sub mainForm_Load(sender As Object, e As EventArgs) Handles Me.Load
         TableLayoutPanel1.Visible = False
 

@@ -23,6 +23,85 @@ Namespace CYNOLORFirmwareService
         End Sub
     End Class
     
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetFirmwareVersionsRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetFirmwareVersions", [Namespace]:="http://firmware-updates.example/", Order:=0)>  _
+        Public Body As GetFirmwareVersionsRequestBody
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetFirmwareVersionsResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetFirmwareVersionsResponse", [Namespace]:="http://firmware-updates.example/", Order:=0)>  _
+        Public Body As GetFirmwareVersionsResponseBody
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://firmware-updates.example/")>  _
+    Public Class GetFirmwareVersionsResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public GetFirmwareVersionsResult As ArrayOfString
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Runtime.Serialization", "4.0.0.0"),  _
+     System.Runtime.Serialization.CollectionDataContractAttribute(Name:="ArrayOfString", [Namespace]:="http://firmware-updates.example/", ItemName:="string")>  _
+    Public Class ArrayOfString
+        Inherits System.Collections.Generic.List(Of String)
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetFileRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetFile", [Namespace]:="http://firmware-updates.example/", Order:=0)>  _
+        Public Body As GetFileRequestBody
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://firmware-updates.example/")>  _
+    Public Class GetFileRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public id As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
+        Public version As String
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class GetFileResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Name:="GetFileResponse", [Namespace]:="http://firmware-updates.example/", Order:=0)>  _
+        Public Body As GetFileResponseBody
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://firmware-updates.example/")>  _
+    Public Class GetFileResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public GetFileResult() As Byte
+    End Class
+    
     ''' <summary>
     ''' Each operation has two forms. One implements the contract and takes the wrapped request, and
     ''' a public overload takes plain arguments. A client whose channel has faulted cannot be
