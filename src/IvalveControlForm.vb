@@ -1150,19 +1150,11 @@ Public Class IvalveControlForm
 
     Private Function Is_Firmware_Out_Of_Date(ByVal Current_Firmware As Version, ByVal Newest_Firmware As Version) As Boolean
         Dim IsOutOfDate As Boolean = False
-        ' Determines whether the firmware is out of date by comparing each major, minor, and build number.
+        ' Determines whether the firmware is out of date by comparing major, then minor, then build number; the first that differs decides.
         ' We ignore the case where the valve has a greater version number than the newest version as valve firmware may actually be ahead
         ' of what's on the website at times.
 
-        If Newest_Firmware.major > Current_Firmware.major Then
-            IsOutOfDate = True
-        End If
-        If Newest_Firmware.minor > Current_Firmware.minor Then
-            IsOutOfDate = True
-        End If
-        If Newest_Firmware.build > Current_Firmware.build Then
-            IsOutOfDate = True
-        End If
+        IsOutOfDate = Not (Newest_Firmware <= Current_Firmware)
         Return IsOutOfDate
     End Function
 

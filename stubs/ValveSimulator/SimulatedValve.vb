@@ -14,6 +14,8 @@ Public Class SimulatedValve
     Private Const O_RDWR As Integer = 2
     Private Const O_NOCTTY As Integer = &H100
     Private Const POLLIN As Short = 1
+    Private Const TIOCINQ As Integer = &H541B
+    Private Const TCIFLUSH As Integer = 0
 
     <StructLayout(LayoutKind.Sequential)>
     Private Structure PollFd
@@ -34,6 +36,8 @@ Public Class SimulatedValve
     Private Declare Function tcgetattr Lib "libc" (fd As Integer, termios As Byte()) As Integer
     Private Declare Sub cfmakeraw Lib "libc" (termios As Byte())
     Private Declare Function tcsetattr Lib "libc" (fd As Integer, actions As Integer, termios As Byte()) As Integer
+    Private Declare Function ioctl Lib "libc" (fd As Integer, request As Integer, ByRef value As Integer) As Integer
+    Private Declare Function tcflush Lib "libc" (fd As Integer, queue As Integer) As Integer
     Private Declare Ansi Function symlink Lib "libc" (target As String, linkpath As String) As Integer
     Private Declare Ansi Function unlink Lib "libc" (path As String) As Integer
 
@@ -100,6 +104,10 @@ Public Class SimulatedValve
                     line.Append(ChrW(buffer(i)))
                     Continue For
                 End If
+                ' Replies the program never read (after a timeout, say) are dropped, as a real port
+                ' drops them when the program closes it.
+                Dim unread As Integer
+                If ioctl(slave, TIOCINQ, unread) = 0 AndAlso unread > 0 Then tcflush(slave, TCIFLUSH)
                 Dim reply As String = Answer(line.ToString.Trim)
                 line.Clear()
                 If reply IsNot Nothing Then
