@@ -11,10 +11,9 @@ Module Program
     Sub Main(args As String())
         Dim prefix As String = If(args.Length > 0, args(0), "http://127.0.0.1:8731/")
         Dim folder As String = If(args.Length > 1, args(1), Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "firmware"))
-        Using server As New FirmwareServer(prefix, folder)
-            server.Start()
-            Console.WriteLine("Firmware service at " & prefix & " serving " & folder)
-            Thread.Sleep(Timeout.Infinite)
-        End Using
+        Dim server As New FirmwareServer(prefix, folder)
+        server.Start()
+        Console.WriteLine("Firmware service at " & prefix & " serving " & folder)
+        Thread.Sleep(Timeout.Infinite)
     End Sub
 End Module
