@@ -196,7 +196,7 @@ Public Class IvalveControlForm
 
     ' Private members for properties
     Private _HomeAngle As Single = -1
-    Private _HomeOffset As Single = 0
+    Private _HomeOffset As Double = 0
     Private _Echo As Boolean
     Private _HomeonStart As Boolean
     Private _CommandAngle As Single = -1
@@ -472,8 +472,10 @@ Public Class IvalveControlForm
                     Me.Visible = True
                     Return False
                 ElseIf Response = DialogResult.Retry Then
-                    ConnectToValve(ErrorMessage)
+                    Return ConnectToValve(ErrorMessage)
                 End If
+                ' Abort gives up without a connection.
+                Return False
             Else
                 Return False
             End If
@@ -491,9 +493,8 @@ Public Class IvalveControlForm
         Valve_Connected = False
         If SerialPort1.IsOpen Then
             SerialPort1.Close()
-            ' With the port object gone, the Nothing checks in Send_User_Command and Timer1_Tick
-            ' skip all further serial work.
-            SerialPort1 = Nothing
+            ' The port object is kept, so ConnectToValve can open it again. Timer1_Tick skips a
+            ' closed port, and Send_User_Command's serial work fails into its handlers.
             Timer1.Stop()
         End If
     End Sub
@@ -562,15 +563,15 @@ Public Class IvalveControlForm
     ' It uses ValveAngle to draw the valve at its actual angle.
     Private Sub PictureBox1_Paint(sender As Object, e As PaintEventArgs) Handles PictureBox1.Paint
         ' The image is drawn with its point (89, 94) on the rotation origin, near the centre of
-        ' the 183 by 191 box, so the valve turns about that point. CInt rounds ValveAngle to whole
-        ' degrees, so 45.6 draws at 46.
+        ' the 183 by 191 box, so the valve turns about that point. Val reads a reply that is not a
+        ' number as 0, and CInt rounds ValveAngle to whole degrees, so 45.6 draws at 46.
         Dim g As Graphics = e.Graphics
 
         ' Translate the "origin" to the center of the rectangle
         g.TranslateTransform(89, 94)
 
         ' rotate the valve around the origin
-        g.RotateTransform(CInt(ValveAngle))
+        g.RotateTransform(CInt(Val(ValveAngle)))
 
         ' Draw the image relative to the new origin
         g.DrawImage(PictureBox1Image, -89, -94)
@@ -668,7 +669,7 @@ Public Class IvalveControlForm
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' Valve Physical position, Pos, is set form here.
         If (SerialPort1 Is Nothing OrElse Not SerialPort1.IsOpen()) Then
-            ' The port is set to Nothing on disconnect, while Timer1 can still be running because
+            ' The port is closed on disconnect, while Timer1 can still be running because
             ' Send_User_Command restarts it.
             Exit Sub
         End If
@@ -739,36 +740,42 @@ Public Class IvalveControlForm
     End Sub
     ''' <summary>
     ''' Every path ends by reading angle-home back into the text box. After a confirmed change, a
-    ''' read-back that differs from the request means the valve did not keep the new value.
+    ''' read-back that differs from the request means the valve did not keep the new value. A valve
+    ''' that does not answer is disconnected instead.
     ''' </summary>
     Private Sub Update_After_Home()
         Dim newHomeAngle As Single
-        If Not Single.TryParse(After_Home_Angle_TextBox.Text, newHomeAngle) Then
-            MsgBox("After Home Position of " & After_Home_Angle_TextBox.Text & " is invalid! Reverting to previous value.", MsgBoxStyle.OkOnly)
+        Try
+            If Not Single.TryParse(After_Home_Angle_TextBox.Text, newHomeAngle) Then
+                MsgBox("After Home Position of " & After_Home_Angle_TextBox.Text & " is invalid! Reverting to previous value.", MsgBoxStyle.OkOnly)
 
-            SerialPort1.Write("angle-home" & Chr(10))
-            Dim Value1 As String = SerialPort1.ReadLine.TrimEnd(Chr(13))
-            Single.TryParse(Value1, HomeAngle)
-        Else
-            ' Check if the user is sure before continuing.
-            If MsgBox("Changing the After Home value sets the position the valve moves to after homing. Do you wish to continue?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                HomeAngle = newHomeAngle
-                Send_User_Command("after-home " & HomeAngle.ToString)
-                PosTextbox.Text = After_Home_Angle_TextBox.Text
-            Else
                 SerialPort1.Write("angle-home" & Chr(10))
                 Dim Value1 As String = SerialPort1.ReadLine.TrimEnd(Chr(13))
                 Single.TryParse(Value1, HomeAngle)
-                Exit Sub
-            End If
+            Else
+                ' Check if the user is sure before continuing.
+                If MsgBox("Changing the After Home value sets the position the valve moves to after homing. Do you wish to continue?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                    HomeAngle = newHomeAngle
+                    Send_User_Command("after-home " & HomeAngle.ToString)
+                    PosTextbox.Text = After_Home_Angle_TextBox.Text
+                Else
+                    SerialPort1.Write("angle-home" & Chr(10))
+                    Dim Value1 As String = SerialPort1.ReadLine.TrimEnd(Chr(13))
+                    Single.TryParse(Value1, HomeAngle)
+                    Exit Sub
+                End If
 
-            SerialPort1.Write("angle-home" & Chr(10))
-            Dim Value2 As String = SerialPort1.ReadLine.TrimEnd(Chr(13))
-            Single.TryParse(Value2, HomeAngle)
-            If HomeAngle <> newHomeAngle Then
-                MsgBox("After Home Position of " & newHomeAngle.ToString & " is invalid! Reverting to previous value.", MsgBoxStyle.OkOnly)
+                SerialPort1.Write("angle-home" & Chr(10))
+                Dim Value2 As String = SerialPort1.ReadLine.TrimEnd(Chr(13))
+                Single.TryParse(Value2, HomeAngle)
+                If HomeAngle <> newHomeAngle Then
+                    MsgBox("After Home Position of " & newHomeAngle.ToString & " is invalid! Reverting to previous value.", MsgBoxStyle.OkOnly)
+                End If
             End If
-        End If
+        Catch ex As Exception
+            ' A valve that is gone or silent is released, as Send_User_Command does.
+            Disconnect_Valve()
+        End Try
     End Sub
 
 
@@ -787,32 +794,37 @@ Public Class IvalveControlForm
     ''' </summary>
     Private Sub Update_HomeOffset()
         Dim newHomeOffset As Double
-        If Not Double.TryParse(HomeOffset_TextBox.Text, newHomeOffset) Then
-            MsgBox("Home Offset of " & HomeOffset_TextBox.Text & " is invalid! Reverting to previous value.", MsgBoxStyle.OkOnly)
+        Try
+            If Not Double.TryParse(HomeOffset_TextBox.Text, newHomeOffset) Then
+                MsgBox("Home Offset of " & HomeOffset_TextBox.Text & " is invalid! Reverting to previous value.", MsgBoxStyle.OkOnly)
 
-            SerialPort1.Write("homeoffset?" & Chr(10))
-            Dim Value1 As String = SerialPort1.ReadLine.TrimEnd(Chr(13))
-            Double.TryParse(Value1, HomeOffset)
-        Else
-            ' Check if the user is sure before continuing.
-            If MsgBox("Changing the Home Offset value will recalibrate the zero position of the valve! Do you wish to continue?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                HomeOffset = newHomeOffset
-                Send_User_Command("homeoffset " & HomeOffset.ToString)
-                PosTextbox.Text = After_Home_Angle_TextBox.Text
-            Else
                 SerialPort1.Write("homeoffset?" & Chr(10))
                 Dim Value1 As String = SerialPort1.ReadLine.TrimEnd(Chr(13))
                 Double.TryParse(Value1, HomeOffset)
-                Exit Sub
-            End If
+            Else
+                ' Check if the user is sure before continuing.
+                If MsgBox("Changing the Home Offset value will recalibrate the zero position of the valve! Do you wish to continue?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
+                    HomeOffset = newHomeOffset
+                    Send_User_Command("homeoffset " & HomeOffset.ToString)
+                    PosTextbox.Text = After_Home_Angle_TextBox.Text
+                Else
+                    SerialPort1.Write("homeoffset?" & Chr(10))
+                    Dim Value1 As String = SerialPort1.ReadLine.TrimEnd(Chr(13))
+                    Double.TryParse(Value1, HomeOffset)
+                    Exit Sub
+                End If
 
-            SerialPort1.Write("homeoffset?" & Chr(10))
-            Dim Value2 As String = SerialPort1.ReadLine.TrimEnd(Chr(13))
-            Double.TryParse(Value2, HomeOffset)
-            If HomeOffset <> newHomeOffset Then
-                MsgBox("Home Offset of " & newHomeOffset.ToString & " is invalid! Reverting to previous value.", MsgBoxStyle.OkOnly)
+                SerialPort1.Write("homeoffset?" & Chr(10))
+                Dim Value2 As String = SerialPort1.ReadLine.TrimEnd(Chr(13))
+                Double.TryParse(Value2, HomeOffset)
+                If HomeOffset <> newHomeOffset Then
+                    MsgBox("Home Offset of " & newHomeOffset.ToString & " is invalid! Reverting to previous value.", MsgBoxStyle.OkOnly)
+                End If
             End If
-        End If
+        Catch ex As Exception
+            ' A valve that is gone or silent is released, as Send_User_Command does.
+            Disconnect_Valve()
+        End Try
     End Sub
 
     Private Sub HomeButton_Click(sender As Object, e As EventArgs) Handles HomeButton.Click
@@ -838,7 +850,7 @@ Public Class IvalveControlForm
     ''' Sends one command and keeps the form's copy of the valve state in step with it. Timer1 is
     ''' stopped meanwhile so the polling loop cannot interleave its requests and replies with this
     ''' command's. It is restarted at the end even after a failure, which is why Timer1_Tick checks
-    ''' for a missing port.
+    ''' for a closed port.
     ''' </summary>
     Function Send_User_Command(ByVal Command As String) As String
         If SerialPort1 Is Nothing Then
@@ -1141,7 +1153,7 @@ Public Class IvalveControlForm
 
         If Current_Firmware.major > 0 And Current_Firmware.minor > 6 Then
             Return True
-        ElseIf Current_Firmware.major > 2 Then
+        ElseIf Current_Firmware.major > 1 Then
             Return True
         Else
             Return False

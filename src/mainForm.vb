@@ -36,6 +36,7 @@ Public Class mainForm
         TableLayoutPanel1.Controls.Clear()
         For Each Valv As IvalveControlForm In ValveControlList
             Valv.Disconnect_Valve()
+            Valv.Dispose()
         Next
         ValveControlList.Clear()
     End Sub
@@ -123,6 +124,7 @@ Public Class mainForm
         For Each Wasted In toRemove
             ValveControlList.Remove(Wasted)
             TableLayoutPanel1.Controls.Remove(Wasted)
+            Wasted.Dispose()
             ' Once the last valve is gone, the disconnected state and status text are shown.
             If ValveControlList.Count = 0 Then
                 Disconnect_Valves()

@@ -26,6 +26,20 @@ Public Class ValveTests
                        bench.Main.ConnectToolStripMenuItem.PerformClick()
                        Assert.True(bench.Panel.Valve_Connected)
                        Assert.NotSame(first, bench.Panel)
+                       ' A panel whose valve dropped out: Retry then Abort gives up, and once the
+                       ' valve is back the same panel connects again.
+                       Using panel As New IvalveControlForm
+                           panel.SerialPort1.PortName = Bench.Port(0)
+                           Assert.True(panel.ConnectToValve(False))
+                           bench.Unplug(0)
+                           Ui.WaitFor(Function() Not panel.Valve_Connected, "the dead valve to be disconnected")
+                           Dim connected As Boolean = True
+                           Assert.Equal(2, Ui.Answering(Sub() connected = panel.ConnectToValve(True), DialogResult.Retry, DialogResult.Abort).Count)
+                           Assert.False(connected)
+                           bench.Valves.Add(Bench.Valve(0, "1.8.2x"))
+                           bench.Valves(0).Start()
+                           Assert.True(panel.ConnectToValve(False))
+                       End Using
                    End Using
                End Sub)
     End Sub
@@ -135,6 +149,13 @@ Public Class ValveTests
                        Assert.Single(Ui.Answering(Sub() Ui.Raise(panel.HomeOffset_TextBox, "OnKeyPress", New KeyPressEventArgs(ChrW(13))), DialogResult.Yes))
                        Assert.Equal("12", panel.HomeOffset_TextBox.Text)
                        Assert.Equal("12", Bench.Typed(panel, "homeoffset?"))
+                       ' A valve that drops out leaves both updates without a reply.
+                       bench.Unplug(0)
+                       Ui.WaitFor(Function() Not panel.Valve_Connected, "the dead valve to be disconnected")
+                       For Each box In {panel.After_Home_Angle_TextBox, panel.HomeOffset_TextBox}
+                           box.Text = "5"
+                           Assert.Single(Ui.Answering(Sub() Ui.Raise(box, "OnKeyPress", New KeyPressEventArgs(ChrW(13))), DialogResult.Yes))
+                       Next
                    End Using
                End Sub)
     End Sub
