@@ -493,8 +493,8 @@ Public Class IvalveControlForm
         Valve_Connected = False
         If SerialPort1.IsOpen Then
             SerialPort1.Close()
-            ' The port object is kept, so ConnectToValve can open it again. Timer1_Tick skips a
-            ' closed port, and Send_User_Command's serial work fails into its handlers.
+            ' The port object is kept, so ConnectToValve can open it again. The closed-port checks
+            ' in Send_User_Command and Timer1_Tick skip all further serial work.
             Timer1.Stop()
         End If
     End Sub
@@ -853,7 +853,7 @@ Public Class IvalveControlForm
     ''' for a closed port.
     ''' </summary>
     Function Send_User_Command(ByVal Command As String) As String
-        If SerialPort1 Is Nothing Then
+        If SerialPort1 Is Nothing OrElse Not SerialPort1.IsOpen Then
             Return ""
         End If
         Timer1.Stop()
