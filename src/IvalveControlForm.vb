@@ -219,8 +219,8 @@ Public Class IvalveControlForm
     ' will be easier to adapt (And you can move it to .vb modules if necessary).
 
 
-    ' Form1_Load code used to set up runtime objects, such as the valve image.
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    ' IvalveControlForm_Load code used to set up runtime objects, such as the valve image.
+    Private Sub IvalveControlForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' This is a good place to instantiate, and set members of, new objects.
         PictureBox1Image = My.Resources.ButterflyGraphic
