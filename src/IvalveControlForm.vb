@@ -282,7 +282,7 @@ Public Class IvalveControlForm
         Single.TryParse(Angle_read, CommandAngle)
 
         'Read Com Port
-        COM_Port_TextBox.Text = SerialPort1.PortName.ToString
+        COM_Port_TextBox.Text = SerialPort1.PortName
 
         'Read Part Number
         SerialPort1.Write("pn" & Chr(10))
@@ -591,7 +591,7 @@ Public Class IvalveControlForm
         If supports_Errors = True Then
             warningText = ""
             SerialPort1.Write("error" & Chr(10))
-            Error_TextBox.Text = SerialPort1.ReadLine.TrimEnd(Chr(13)).ToString
+            Error_TextBox.Text = SerialPort1.ReadLine.TrimEnd(Chr(13))
             ' Only the exact reply "0" counts as no error.
             If Error_TextBox.Text = "0" Then
                 Error_TextBox.BackColor = Color.LightGreen
@@ -609,7 +609,7 @@ Public Class IvalveControlForm
             Error_TextBox.ForeColor = Color.Black
 
             SerialPort1.Write("warning" & Chr(10))
-            Warning_TextBox.Text = SerialPort1.ReadLine.TrimEnd(Chr(13)).ToString
+            Warning_TextBox.Text = SerialPort1.ReadLine.TrimEnd(Chr(13))
             If Warning_TextBox.Text = "0" Then
                 Warning_TextBox.BackColor = Color.LightGreen
                 WarningPictureBox.Visible = False
@@ -687,7 +687,7 @@ Public Class IvalveControlForm
             ' Write the position command to the port.
             SerialPort1.Write("pos" & Chr(10))
             ' Read the serial data
-            ValveAngle = SerialPort1.ReadLine().ToString.TrimEnd(Chr(13))
+            ValveAngle = SerialPort1.ReadLine().TrimEnd(Chr(13))
             ' ValveAngle also sets the rotation drawn by PictureBox1_Paint.
             TrueAngleTextBox.Text = ValveAngle
 
@@ -696,7 +696,7 @@ Public Class IvalveControlForm
                 ' pairs with this request's reply.
                 SerialPort1.DiscardInBuffer()
                 SerialPort1.Write("temp" & Chr(10))
-                Temp_TextBox.Text = SerialPort1.ReadLine().ToString.TrimEnd(Chr(13)) + "°C"
+                Temp_TextBox.Text = SerialPort1.ReadLine().TrimEnd(Chr(13)) + "°C"
             End If
 
             If supports_Errors Then
@@ -706,10 +706,10 @@ Public Class IvalveControlForm
             If supports_Current Then
                 SerialPort1.DiscardInBuffer()
                 SerialPort1.Write("current" & Chr(10))
-                Current_TextBox.Text = SerialPort1.ReadLine().ToString.TrimEnd(Chr(13)) + "A"
+                Current_TextBox.Text = SerialPort1.ReadLine().TrimEnd(Chr(13)) + "A"
 
                 SerialPort1.Write("maxcurrent" & Chr(10))
-                Max_Current_TextBox.Text = SerialPort1.ReadLine().ToString.TrimEnd(Chr(13)) + "A"
+                Max_Current_TextBox.Text = SerialPort1.ReadLine().TrimEnd(Chr(13)) + "A"
             End If
 
             PictureBox1.Invalidate()
@@ -725,7 +725,7 @@ Public Class IvalveControlForm
     ' Valve Open/Close feedback Code
     Private Sub AngScrollBar_Scroll(sender As Object, e As EventArgs) Handles AngScrollBar.Scroll
         ' Each Scroll event sends a move, so dragging sends one command per whole-degree step.
-        CommandAngle = CSng(AngScrollBar.Value)
+        CommandAngle = AngScrollBar.Value
         Send_User_Command("ang " & CommandAngle.ToString)
     End Sub
 
