@@ -303,7 +303,7 @@ Public Class IvalveControlForm
         Dim VersionNumber As String = SerialPort1.ReadLine() ' VERSIONS AFTER 1.7.1 ADD AN x TO THE END OF VERSION NUMBERS. EX: 1.8.2x
         ' Strips the trailing x and carriage return before parsing, so "1.8.2x" followed by CR
         ' becomes "1.8.2". The text box shows the untrimmed reply.
-        ValveFirmwareVersion = New Version(VersionNumber.TrimEnd(Chr(120), Chr(13)))
+        ValveFirmwareVersion = New Version(VersionNumber.TrimEnd("x"c, Chr(13)))
         Firmware_TextBox.Text = VersionNumber
 
         ' Firmware 1.8.1 and later report the echo state directly. Older firmware is sent stop and
