@@ -266,8 +266,6 @@ Public Class IvalveControlForm
     ' Reads the valve's position, identification, firmware version and settings,
     ' and enables the controls for the features the firmware supports.
     Private Sub InitializeValve()
-        Dim Angle_read As String
-
         ' The position request is the first exchange after the port opens. Any exception in this
         ' method, including a ReadLine timeout, propagates to ConnectToValve, which disconnects.
         SerialPort1.Write("pos" & Chr(10))
@@ -275,11 +273,9 @@ Public Class IvalveControlForm
         ' Initialize the Valve position
         ValveAngle = SerialPort1.ReadLine.TrimEnd(Chr(13))
 
-        ' Read the valve's position from the serial port and update the goal angle.
-        Angle_read = ValveAngle
-        ' TryParse writes through the CommandAngle setter, so a non-numeric position reply sets
-        ' the goal to 0.
-        Single.TryParse(Angle_read, CommandAngle)
+        ' Update the goal angle from the valve's position. TryParse writes through the
+        ' CommandAngle setter, so a non-numeric position reply sets the goal to 0.
+        Single.TryParse(ValveAngle, CommandAngle)
 
         'Read Com Port
         COM_Port_TextBox.Text = SerialPort1.PortName
@@ -586,10 +582,8 @@ Public Class IvalveControlForm
         ' Sends error and then warning as two request and reply pairs, and builds the Status tab
         ' text with the error line first. A nonzero code that is not numeric makes CInt throw to
         ' the caller; in Timer1_Tick that starts the dead-valve timer.
-        Dim warningText As String
-        warningText = ""
+        Dim warningText As String = ""
         If supports_Errors = True Then
-            warningText = ""
             SerialPort1.Write("error" & Chr(10))
             Error_TextBox.Text = SerialPort1.ReadLine.TrimEnd(Chr(13))
             ' Only the exact reply "0" counts as no error.
@@ -869,16 +863,14 @@ Public Class IvalveControlForm
             ' skips the local update, although the valve still received the text.
             CommandSet = Command.Split(" ")
             If CommandSet.Length > 0 Then
-                Dim CommandTest As String = CommandSet(0)
-                Select Case CommandTest
+                Select Case CommandSet(0)
                     ' Select Case selects the command name (the first word in Command) to
                     ' determine what needs to be done. Commands that have parameters read
                     ' them in their own cases. Unknown commands are expected to answer.
 
                     Case "ang"
                         If CommandSet.Length = 2 Then
-                            Dim TempAngle As String = CommandSet(1)
-                            Single.TryParse(TempAngle, CommandAngle)
+                            Single.TryParse(CommandSet(1), CommandAngle)
                             CurrentlyEchoing = False
                         End If
 
@@ -896,8 +888,7 @@ Public Class IvalveControlForm
                         ' was off before.
                         If CommandSet.Length = 2 And supports_Echo = True Then
                             Dim EchoMode As UInteger
-                            Dim TempEcho As String = CommandSet(1)
-                            If Single.TryParse(TempEcho, EchoMode) Then
+                            If Single.TryParse(CommandSet(1), EchoMode) Then
                                 If EchoMode = 1 Then
                                     Echo = True
                                     CurrentlyEchoing = True
@@ -911,8 +902,7 @@ Public Class IvalveControlForm
                     Case "homeonstart"
                         If CommandSet.Length = 2 And supports_HomeOnStart Then
                             Dim HomeonStartMode As UInteger
-                            Dim TempHome As String = CommandSet(1)
-                            If Single.TryParse(TempHome, HomeonStartMode) Then
+                            If Single.TryParse(CommandSet(1), HomeonStartMode) Then
                                 If HomeonStartMode = 1 Then
                                     HomeonStart = True
                                     CurrentlyEchoing = True
@@ -1161,13 +1151,11 @@ Public Class IvalveControlForm
     End Function
 
     Private Function Is_Firmware_Out_Of_Date(ByVal Current_Firmware As Version, ByVal Newest_Firmware As Version) As Boolean
-        Dim IsOutOfDate As Boolean = False
         ' Determines whether the firmware is out of date by comparing major, then minor, then build number; the first that differs decides.
         ' We ignore the case where the valve has a greater version number than the newest version as valve firmware may actually be ahead
         ' of what's on the website at times.
 
-        IsOutOfDate = Not (Newest_Firmware <= Current_Firmware)
-        Return IsOutOfDate
+        Return Not (Newest_Firmware <= Current_Firmware)
     End Function
 
     Private Sub DeadValve_Timer_Tick(sender As Object, e As EventArgs) Handles DeadValve_Timer.Tick
