@@ -51,7 +51,7 @@ Public Class IvalveControlForm
     Dim NewestFirmwareVersion As Version
     Dim Form_Updating_Scrollbar As Boolean = False
 
-    Public Overloads Property HomeAngle As Single
+    Public Property HomeAngle As Single
         Get
             Return _HomeAngle
         End Get
@@ -65,7 +65,7 @@ Public Class IvalveControlForm
             After_Home_Angle_TextBox.Text = HomeAngle.ToString
         End Set
     End Property
-    Public Overloads Property HomeOffset As Double
+    Public Property HomeOffset As Double
         Get
             Return _HomeOffset
         End Get
@@ -76,7 +76,7 @@ Public Class IvalveControlForm
             HomeOffset_TextBox.Text = HomeOffset.ToString
         End Set
     End Property
-    Public Overloads Property Echo As Boolean
+    Public Property Echo As Boolean
         Get
             Return _Echo
         End Get
@@ -89,7 +89,7 @@ Public Class IvalveControlForm
             End If
         End Set
     End Property
-    Public Overloads Property HomeonStart As Boolean
+    Public Property HomeonStart As Boolean
         Get
             Return _HomeonStart
         End Get
@@ -101,7 +101,7 @@ Public Class IvalveControlForm
         End Set
     End Property
 
-    Public Overloads Property CommandAngle As Single
+    Public Property CommandAngle As Single
         Get
             Return _CommandAngle
         End Get
@@ -117,7 +117,7 @@ Public Class IvalveControlForm
             End If
         End Set
     End Property
-    Public Overloads Property IsSlow As Boolean
+    Public Property IsSlow As Boolean
         Get
             Return _IsSlow
         End Get
