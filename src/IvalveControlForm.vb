@@ -481,11 +481,7 @@ Public Class IvalveControlForm
     End Function
 
     Sub Disconnect_Valve()
-        ' Called from several failure paths, so it returns quietly once the port has been
-        ' released.
-        If SerialPort1 Is Nothing Then
-            Return
-        End If
+        ' Called from several failure paths, so a port that is already closed is left alone.
         Valve_Connected = False
         If SerialPort1.IsOpen Then
             SerialPort1.Close()
@@ -662,7 +658,7 @@ Public Class IvalveControlForm
     ' Timer loop to update the conditions of the valve in the status textboxes.
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' Valve Physical position, Pos, is set form here.
-        If (SerialPort1 Is Nothing OrElse Not SerialPort1.IsOpen()) Then
+        If Not SerialPort1.IsOpen() Then
             ' The port is closed on disconnect, while Timer1 can still be running because
             ' Send_User_Command restarts it.
             Exit Sub
@@ -847,7 +843,7 @@ Public Class IvalveControlForm
     ''' for a closed port.
     ''' </summary>
     Function Send_User_Command(ByVal Command As String) As String
-        If SerialPort1 Is Nothing OrElse Not SerialPort1.IsOpen Then
+        If Not SerialPort1.IsOpen Then
             Return ""
         End If
         Timer1.Stop()
